@@ -158,7 +158,12 @@ Public Class CommNet
         Set(ByVal value As Short)
             ' The threshold may not exceed the read buffer size, so set the buffer size first.
             If (0 <= value) And (value <= Me.serialPort.ReadBufferSize) Then
-                Me.serialPort.ReceivedBytesThreshold = value
+                ' Mono's setter throws NotImplementedException; the threshold only drives the
+                ' DataReceived event, which nothing here uses.
+                Try
+                    Me.serialPort.ReceivedBytesThreshold = value
+                Catch ex As NotImplementedException
+                End Try
             End If
         End Set
     End Property
@@ -203,16 +208,16 @@ Public Class CommNet
             Dim rtn As Short = -1
 
             Select Case serialPort.StopBits
-                Case StopBits.None
+                Case System.IO.Ports.StopBits.None
                     rtn = -1
                     Exit Select
-                Case StopBits.One
+                Case System.IO.Ports.StopBits.One
                     rtn = cbr1bit
                     Exit Select
-                Case StopBits.OnePointFive
+                Case System.IO.Ports.StopBits.OnePointFive
                     rtn = cbr15bit
                     Exit Select
-                Case StopBits.Two
+                Case System.IO.Ports.StopBits.Two
                     rtn = cbr2bit
                     Exit Select
                 Case Else
@@ -227,13 +232,13 @@ Public Class CommNet
             If (0 <= value) And (value <= 2) Then
                 Select Case value
                     Case cbr1bit
-                        serialPort.StopBits = StopBits.One
+                        serialPort.StopBits = System.IO.Ports.StopBits.One
                         Exit Select
                     Case cbr15bit
-                        serialPort.StopBits = StopBits.OnePointFive
+                        serialPort.StopBits = System.IO.Ports.StopBits.OnePointFive
                         Exit Select
                     Case cbr2bit
-                        serialPort.StopBits = StopBits.Two
+                        serialPort.StopBits = System.IO.Ports.StopBits.Two
                         Exit Select
                 End Select
             End If
