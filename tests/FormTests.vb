@@ -14,11 +14,16 @@ Public Class FormTests
     End Sub
 
     ''' <summary>Starts the main window, which reads the saved port; returns that port.</summary>
-    Private Shared Function StartMain() As Short
+    Friend Shared Function StartMain() As Short
         VM82PA1.iSetPort = 0
         Forms.frmMain.Show()
         Forms.frmMain.Close()
         Return VM82PA1.iSetPort
+    End Function
+
+    ''' <summary>The texts of a row's cells after its data number.</summary>
+    Friend Shared Function Cells(row As ListViewItem) As String()
+        Return row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text).ToArray()
     End Function
 
     Private Shared Function ShowStoreWithRows(ParamArray records() As String) As VM82PA1.frmStore
@@ -94,11 +99,9 @@ Public Class FormTests
         Dim store = ShowStoreWithRows(Record, "002 2005/03/01 08:05 450 00   0 0 2")
         Dim row = store.lsvData.Items(0)
         Assert.Equal("     001", row.Text)
-        Assert.Equal({"2005/Feb/22 10:30", "12.3", "mm/s", "EQ PEAK", "3Hz ～ 1kHz", "OVER"},
-                     row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text))
+        Assert.Equal({"2005/Feb/22 10:30", "12.3", "mm/s", "EQ PEAK", "3Hz ～ 1kHz", "OVER"}, Cells(row))
         row = store.lsvData.Items(1)
-        Assert.Equal({"450", "G", "RMS", "1Hz ～ 100Hz", "-"},
-                     row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(2).Select(Function(s) s.Text))
+        Assert.Equal({"2005/Mar/01 08:05", "450", "G", "RMS", "1Hz ～ 100Hz", "-"}, Cells(row))
         store.lsvData.Items.Clear()
         store.Close()
     End Sub
