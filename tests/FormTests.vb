@@ -26,7 +26,7 @@ Public Class FormTests
         Return row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text).ToArray()
     End Function
 
-    Private Shared Function ShowStoreWithRows(ParamArray records() As String) As VM82PA1.frmStore
+    Friend Shared Function ShowStoreWithRows(ParamArray records() As String) As VM82PA1.frmStore
         StartMain()
         Dim store = Forms.frmStore
         store.Show()

@@ -1,5 +1,3 @@
-Imports VM82PA1.My.MyProject
-
 Public Class MeterTests
 
     Private Shared ReadOnly ThreeRecords As String() = {
@@ -9,11 +7,10 @@ Public Class MeterTests
 
     ''' <summary>Opens the stored-data dialog as the program does, with the saved port 1.</summary>
     Private Shared Function ShowStore() As VM82PA1.frmStore
-        FormTests.StartMain()
+        Dim store = FormTests.ShowStoreWithRows()
         VM82PA1.iSetPort = 1
-        Forms.frmStore.Show()
-        Forms.frmStore.lsvData.Items.Clear()
-        Return Forms.frmStore
+        store.lsvData.Items.Clear()
+        Return store
     End Function
 
     Private Shared Function RowTexts(store As VM82PA1.frmStore) As String()
