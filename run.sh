@@ -20,15 +20,22 @@ case "${1:-}" in
     dotnet test "$top/tests" ;;
   start)
     records=$(realpath "${2:-$top/stubs/Meter/records.txt}")
+    # frmMain quits when a process of its name runs, but Mono names other processes after its
+    # runtime's file: both copies run through one named copy of it, made once (replacing it
+    # would rename a copy running on it).
+    [ -e "$top/obj/VM82PA1" ] || cp "$(readlink -f "$(command -v mono)")" "$top/obj/VM82PA1"
+    # A live COM1 link is a running copy's line: this one starts alone and leaves it be.
+    bin=$top/src/bin/Debug/net48
+    if [ -L "$bin/COM1" ] && [ -e "$bin/COM1" ]; then cd "$bin"; exec "$top/obj/VM82PA1" VM82PA1.exe; fi
     dotnet build "$top/src" -v q
     dotnet build "$top/stubs/Meter" -v q
-    cd "$top/src/bin/Debug/net48"
+    cd "$bin"
     rm -f COM1 meter
     socat pty,raw,echo=0,link=COM1 pty,raw,echo=0,link=meter & socat_pid=$!
     trap 'kill $socat_pid ${meter_pid:-} 2>/dev/null; rm -f COM1 meter' EXIT
     while [ ! -e COM1 ] || [ ! -e meter ]; do sleep 0.1; done
     mono "$top/stubs/Meter/bin/Debug/net48/Meter.exe" meter "$records" & meter_pid=$!
-    mono VM82PA1.exe ;;
+    "$top/obj/VM82PA1" VM82PA1.exe ;;
   *)
     sed -n '2,4p' "$0"; exit 2 ;;
 esac
