@@ -58,6 +58,14 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub ExitClosesTheMainWindow()
+        Dim main = Forms.frmMain
+        main.Show()
+        main.cmdExit.PerformClick()
+        Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub SetupStoresTheChosenPort()
         Dim saved = StartMain()
         Try
