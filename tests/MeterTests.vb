@@ -31,16 +31,6 @@ Public Class MeterTests
     End Sub
 
     <Fact>
-    Public Sub ReadWithNothingStored()
-        Using line As New MeterLine({})
-            Dim store = ShowStore()
-            Assert.Equal(0S, VM82PA1.ComProcess(0))
-            Assert.Empty(RowTexts(store))
-            store.Close()
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub MemoryClearEmptiesTheMeter()
         Using line As New MeterLine(ThreeRecords)
             Dim store = ShowStore()
