@@ -96,7 +96,8 @@ Public Class CommNet
             Return getDataBitEnum(serialPort.DataBits)
         End Get
         Set(ByVal value As Short)
-            If (0 <= value) And (value <= 4) Then
+            ' Code 0 (four bits) is ignored too: the port takes 5 to 8 data bits.
+            If (1 <= value) And (value <= 4) Then
                 Me.serialPort.DataBits = getDataBitNum(value)
             End If
         End Set

@@ -31,6 +31,7 @@ Public Class CommTests
         Using com As New VM82PA1.CommNet
             com.BaudRate = 15
             com.ByteSize = 5
+            com.ByteSize = 0
             com.StopBits = 3
             com.FlowControls = 8
             com.CommPort = 0
