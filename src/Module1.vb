@@ -512,7 +512,7 @@ Module Module1
 
         ' ファイルクローズ
         Try
-            FileClose(1)
+            FileClose(iLineIO)
         Catch er As Exception
             MsgBox(er.Message, MsgBoxStyle.Critical, "Warning")
             iReturn = -1
