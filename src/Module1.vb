@@ -116,7 +116,7 @@ Module Module1
 
         'オープンしていない、かつポートNoが設定されていない、
         'コマンドポートのオープンが失敗した場合のエラー処理
-        If objCom.IsOpen = False AndAlso (iSetPort < 0 Or objCom.OpenComm() < 0) Then
+        If objCom.IsOpen = False AndAlso (iSetPort < 0 OrElse objCom.OpenComm() < 0) Then
             MsgBox(My.Resources.stCommErrMsg, MsgBoxStyle.Critical, "Warning")
             ComProcess = 1
             Exit Function

@@ -59,10 +59,14 @@ Public Class MeterTests
 
     <Fact>
     Public Sub NoPortGivesAnError()
-        Using answers As New MsgBoxAnswer(DialogResult.OK)
+        Using line As New MeterLine(), answers As New MsgBoxAnswer(DialogResult.OK)
             VM82PA1.iSetPort = -1
             Assert.Equal(1S, VM82PA1.ComProcess(0))
             Assert.Equal({"Warning"}, answers.Titles)
+            ' COM1 is left closed: this process holds no handle on its pseudo-terminal.
+            Dim holders = Process.Start(New ProcessStartInfo("sh", "-c ""ls -l /proc/$PPID/fd | grep -c $(readlink -f COM1)""") With {
+                .UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal("0", holders.StandardOutput.ReadToEnd().Trim())
         End Using
     End Sub
 
