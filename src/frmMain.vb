@@ -147,7 +147,7 @@ Friend Class frmMain
         astFreqRange(3, 3) = ""
 
 		'ポート番号の初期化
-		iSetPort = CShort(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\DRAMEZA\VM-82A DataTransfer", "PORT", 1))
+		iSetPort = CShort(If(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\DRAMEZA\VM-82A DataTransfer", "PORT", 1), 1))
 		'保存パスの初期化
 		stSavePath = Environ("USERPROFILE")
 	End Sub
