@@ -377,6 +377,7 @@ Friend Class frmStore
                 iRtn = 0
             End If
         Loop
+        objSaveFileDialog.Dispose()
         Me.Cursor = Cursors.Default
         setEnableUi(True)
 
