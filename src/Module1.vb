@@ -103,11 +103,11 @@ Module Module1
         objCom = New VM82PA1.CommNet
         With objCom
             .CommPort = iSetPort
-            .BaudRate = 5
-            .ByteSize = 4
-            .FlowControls = 2
-            .StopBits = 2
-            .Parity = 0
+            .BaudRate = cbr4800
+            .ByteSize = cbr8bit
+            .FlowControls = cfcRtsCts
+            .StopBits = cbr2bit
+            .Parity = cbrNone
             .ReceiveBuffSize = 2048
             .SendBuffSize = 2048
             .ReceiveNotifySize = 1024
