@@ -80,7 +80,7 @@ Module Module1
         Dim iProcStep, iByteRead, iCnt, iRetNum As Short
         Dim iCnt2 As Short
         Dim iTimeOutCnt As Short                'エラー許容数
-        Dim iCheckSum As Integer
+        Dim iTimeLimit As Integer
         Dim iReadFlg As Short
         Dim iErrCnt As Short            'エラー回数のカウント変数
         Dim iRetryFlg As Short          '再受信フラグ
@@ -149,7 +149,7 @@ Module Module1
                         iProcStep = 6
                     End If
                     'TimeOut設定
-                    iCheckSum = System.Environment.TickCount + tWaitDirect
+                    iTimeLimit = System.Environment.TickCount + tWaitDirect
                 Case 1, 6           'Ack受信
                     iByteRead = objCom.ReadComm(stRecv, 1)
                     If iByteRead > 0 Then
@@ -166,7 +166,7 @@ Module Module1
                                 End If
                             End If
                             'TimeOut取り消し
-                            iCheckSum = 0
+                            iTimeLimit = 0
                             iCnt = 1
                             Do
                                 'Acknowledgeが帰って来ているかのチェック
@@ -208,7 +208,7 @@ Module Module1
                                 Exit While
                             End If
                             'TimeOut設定
-                            iCheckSum = System.Environment.TickCount + tWaitDirect
+                            iTimeLimit = System.Environment.TickCount + tWaitDirect
                         End If
                     ElseIf iByteRead < 0 Then
                         MsgBox(My.Resources.stCommErrMsg, MsgBoxStyle.Critical, "Warning")
@@ -228,7 +228,7 @@ Module Module1
                         '次のステップに移行
                         iProcStep = 3
                         'TimeOut設定
-                        iCheckSum = System.Environment.TickCount + tWaitDirect
+                        iTimeLimit = System.Environment.TickCount + tWaitDirect
                     End If
 
                 Case 3                  '通信データ受信、待ち
@@ -249,7 +249,7 @@ Module Module1
                                 End If
                             End If
                             'TimeOut取り消し
-                            iCheckSum = 0
+                            iTimeLimit = 0
                             '複数レシーブフラグ開放
                             iRetryFlg = 0
                             Select Case iComMode
@@ -261,7 +261,7 @@ Module Module1
                                         'DORデータ分割受信状態
                                         If Left(Right(stHead, 3), 1) <> Chr(4) Then     'EOT 受信で終了
                                             iProcStep = 4   'ACKを送信してもう一回受信
-                                            iCheckSum = System.Environment.TickCount + tWaitDirect
+                                            iTimeLimit = System.Environment.TickCount + tWaitDirect
                                         Else
                                             Exit While   'EOTが見つかったので終了
                                         End If
@@ -307,11 +307,11 @@ Module Module1
                     '次のステップに移行
                     iProcStep = 3
                     'TimeOut設定
-                    iCheckSum = System.Environment.TickCount + tWaitDirect
+                    iTimeLimit = System.Environment.TickCount + tWaitDirect
             End Select
 
             '通信データのチェック
-            If (iCheckSum < System.Environment.TickCount) And (iCheckSum <> 0) Then
+            If (iTimeLimit < System.Environment.TickCount) And (iTimeLimit <> 0) Then
                 If iErrCnt = iTimeOutCnt Then
                     MsgBox(My.Resources.stCommErrMsg, MsgBoxStyle.Critical, "Warning")
                     ComProcess = 1     '通信エラー
