@@ -438,7 +438,7 @@ Module Module1
         '           : 1.30    2006.01.15
         '             1.3.1   プログレスバーの有効/無効修正
         '----------------------------------------------------------------------------
-        Dim stFileName2, stData, stDataNo As String
+        Dim stNumber, stData, stDataNo As String
         Dim iLineIO As Integer
         Dim iLineNo, iReturn As Short
         Dim objListItem As System.Windows.Forms.ListViewItem
@@ -490,8 +490,8 @@ Module Module1
             End If
             ' データ出力
             objListItem = frmStore.lsvData.Items.Item(iLineNo)
-            stFileName2 = Val(objListItem.Text)
-            stDataNo = (VB6.Format(stFileName2, "000"))
+            stNumber = Val(objListItem.Text)
+            stDataNo = (VB6.Format(stNumber, "000"))
 
             stData = """" & stDataNo & ""","
             stData = stData & """" & objListItem.SubItems.Item(1).Text & ""","
