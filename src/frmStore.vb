@@ -50,8 +50,8 @@ Friend Class frmStore
         Dim iAns As Short
 
         iAns = MsgBox(stMsg3, MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Question")
-        ' 1 is the OK result; Cancel skips the clear but still refreshes the save menu below.
-        If iAns = 1 Then
+        ' Cancel skips the clear but still refreshes the save menu below.
+        If iAns = MsgBoxResult.Ok Then
 
             Me.Cursor = Cursors.WaitCursor
 
@@ -92,7 +92,7 @@ Friend Class frmStore
                 If Me.lsvData.Items.Count > 0 Then
                     Dim iAns As Short
                     iAns = MsgBox(stMsg3, MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Question")
-                    If iAns <> 1 Then
+                    If iAns <> MsgBoxResult.Ok Then
                         Exit Sub
                     End If
 
@@ -171,9 +171,9 @@ Friend Class frmStore
         Dim iAns As Short
 
         ' This confirmation comes before the caption check, so even the cancel click must be
-        ' confirmed first. Result 2 is Cancel; any other answer goes on.
+        ' confirmed first. Any answer but Cancel goes on.
         iAns = MsgBox(stMsg4, MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Question")
-        If iAns = 2 Then
+        If iAns = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
@@ -310,7 +310,7 @@ Friend Class frmStore
             ' form open.
             If Me.lsvData.Items.Count > 0 Then
                 iAns = MsgBox(stMsg3, MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Question")
-                If iAns = 1 Then
+                If iAns = MsgBoxResult.Ok Then
                     Me.Cursor = Cursors.WaitCursor
                     Me.Enabled = False
                     Me.prbClear.Visible = True
