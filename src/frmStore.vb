@@ -244,8 +244,7 @@ Friend Class frmStore
         header = lsvData.Columns.Add(My.Resources.str69, defWithColumnMLvl, HorizontalAlignment.Center)	'"計測ﾚﾍﾞﾙ")	
         header = lsvData.Columns.Add(My.Resources.str70, defWithColumnDeno, HorizontalAlignment.Center)	'"分母")	
         header = lsvData.Columns.Add(My.Resources.str71, defWithColumnIDMode, HorizontalAlignment.Center)	'"ID")	
-        ' defWithColumnDate is 125, the same width as defWithColumnFRange.
-        header = lsvData.Columns.Add(My.Resources.str72, defWithColumnDate, HorizontalAlignment.Center)	'"上下限値ﾌﾚｰﾑ(分)")	
+        header = lsvData.Columns.Add(My.Resources.str72, defWithColumnFRange, HorizontalAlignment.Center)	'"上下限値ﾌﾚｰﾑ(分)")	
         header = lsvData.Columns.Add(My.Resources.str73, defWithColumnOver, HorizontalAlignment.Center)	'"超過")	
 
         lsvData.View = View.Details
