@@ -234,25 +234,24 @@ Friend Class frmStore
     ' ﾌｫｰﾑｰロード
     '-------------------------------------------------------------------------------
     Private Sub frmStore_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim headerDumy As ColumnHeader
         Dim header As ColumnHeader
 
         Me.lsvData.Columns.Clear()
 
-        header = lsvData.Columns.Add(My.Resources.str67, defWithColumnDataNo)	'"ﾃﾞｰﾀNO.")'
-        header = lsvData.Columns.Add(My.Resources.str68, defWithColumnDate, HorizontalAlignment.Center)	'"年/月/時刻")	
-        header = lsvData.Columns.Add(My.Resources.str69, defWithColumnMLvl, HorizontalAlignment.Center)	'"計測ﾚﾍﾞﾙ")	
-        header = lsvData.Columns.Add(My.Resources.str70, defWithColumnDeno, HorizontalAlignment.Center)	'"分母")	
-        header = lsvData.Columns.Add(My.Resources.str71, defWithColumnIDMode, HorizontalAlignment.Center)	'"ID")	
-        header = lsvData.Columns.Add(My.Resources.str72, defWithColumnFRange, HorizontalAlignment.Center)	'"上下限値ﾌﾚｰﾑ(分)")	
-        header = lsvData.Columns.Add(My.Resources.str73, defWithColumnOver, HorizontalAlignment.Center)	'"超過")	
+        lsvData.Columns.Add(My.Resources.str67, defWithColumnDataNo)	'"ﾃﾞｰﾀNO.")'
+        lsvData.Columns.Add(My.Resources.str68, defWithColumnDate, HorizontalAlignment.Center)	'"年/月/時刻")	
+        lsvData.Columns.Add(My.Resources.str69, defWithColumnMLvl, HorizontalAlignment.Center)	'"計測ﾚﾍﾞﾙ")	
+        lsvData.Columns.Add(My.Resources.str70, defWithColumnDeno, HorizontalAlignment.Center)	'"分母")	
+        lsvData.Columns.Add(My.Resources.str71, defWithColumnIDMode, HorizontalAlignment.Center)	'"ID")	
+        lsvData.Columns.Add(My.Resources.str72, defWithColumnFRange, HorizontalAlignment.Center)	'"上下限値ﾌﾚｰﾑ(分)")	
+        lsvData.Columns.Add(My.Resources.str73, defWithColumnOver, HorizontalAlignment.Center)	'"超過")	
 
         lsvData.View = View.Details
 
         ' lsvDumy gets the same headers and sits under lsvData, so while lsvData is hidden during
         ' a clear an empty table with the same columns stays visible.
         For Each header In lsvData.Columns
-            headerDumy = lsvDumy.Columns.Add(header.Text, header.Width, header.TextAlign)
+            lsvDumy.Columns.Add(header.Text, header.Width, header.TextAlign)
         Next
 
         lsvDumy.View = lsvData.View
